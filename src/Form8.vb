@@ -1,0 +1,60 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Net
+
+''' <summary>
+''' Downloads the stock recovery image for the phone chosen in Form1, shows progress, and closes
+''' when the transfer ends.
+''' </summary>
+Public Class Form8
+    Dim recovery As String
+    Private WithEvents downloader As New System.Net.WebClient
+    Dim basketlink As String = "https://github.com/example-user/TOOL_ALL_IN_ONE_files/raw/master/Stock_Recovery/"
+    Dim directory As String
+    Private Sub Form8_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If Form1.ComboBox1.SelectedItem = "" Then
+            MsgBox("No phone selected!!")
+            Exit Sub
+        End If
+
+        ' Only these six models set recovery and directory. The folder names must match those
+        ' Form7 recreates.
+        If Form1.ComboBox1.SelectedItem = "OnePlus 3" Then
+            recovery = "OP3_recovery.img"
+            directory = "Stock_recovery\OP3\"
+        ElseIf Form1.ComboBox1.SelectedItem = "OnePlus 3T" Then
+            recovery = "OP3T_recovery.img"
+            directory = "Stock_recovery\OP3T\"
+        ElseIf Form1.ComboBox1.SelectedItem = "OnePlus Two" Then
+            recovery = "OP2_recovery.img"
+            directory = "Stock_recovery\OPT\"
+        ElseIf Form1.ComboBox1.SelectedItem = "OnePlus X" Then
+            recovery = "OPX_recovery.img"
+            directory = "Stock_recovery\OPX\"
+        ElseIf Form1.ComboBox1.SelectedItem = "ZUK Z1" Then
+            recovery = "Stock_recovery_ZZ1.img"
+            directory = "Stock_recovery\ZZ1\"
+        ElseIf Form1.ComboBox1.SelectedItem = "LeEco Le Pro 3" Then
+            recovery = "Stock_recovery_LP3.img"
+            directory = "Stock_recovery\LP3\"
+        End If
+        ' Returns at once while the transfer runs in the background. For "OnePlus 3" it saves
+        ' basketlink + "OP3_recovery.img" as "Stock_recovery\OP3\OP3_recovery.img".
+        downloader.DownloadFileAsync(New Uri(basketlink + recovery), directory + recovery)
+    End Sub
+
+    Private Sub downloader_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles downloader.DownloadProgressChanged
+        ' ProgressPercentage runs from 0 to 100, which matches the bar's default range.
+        ProgressBar1.Value = e.ProgressPercentage
+    End Sub
+
+    Private Sub downloader_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
+        ' Raised on success, failure and cancellation alike.
+        ProgressBar1.Value = 0
+        Me.Close()
+    End Sub
+
+    Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
+
+    End Sub
+End Class
