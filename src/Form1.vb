@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.IO
 Imports System.IO.Compression.ZipFile
 Public Class Form1
-    Dim devicesbat As New ProcessStartInfo(Application.StartupPath + "\devices.bat")
+    Dim devicesbat As New ProcessStartInfo("cmd.exe", "/c """ + Application.StartupPath + "\devices.bat""")
     Public fastyes As String = ""
     Private status2 As String
     Private statu As String
@@ -109,6 +109,11 @@ exit"
 
         Else
             My.Computer.FileSystem.CreateDirectory("Factory_image\N4")
+        End If
+        If My.Computer.FileSystem.DirectoryExists("Factory_image\OPO") Then
+
+        Else
+            My.Computer.FileSystem.CreateDirectory("Factory_image\OPO")
         End If
         If My.Computer.FileSystem.DirectoryExists("Factory_image\OPT") Then
 
@@ -447,7 +452,7 @@ exit"
         ElseIf ComboBox1.SelectedItem = "OnePlus X" Then
             recovery = ("Stock_recovery\OPX\OPX_recovery.img")
         ElseIf ComboBox1.SelectedItem = "ZUK Z1" Then
-            recovery = ("Stock_recovery\ZZ1\ZZ1_recovery.img")
+            recovery = ("Stock_recovery\ZZ1\Stock_recovery_ZZ1.img")
         ElseIf ComboBox1.SelectedItem = "OnePlus 3" Then
             recovery = ("Stock_recovery\OP3\OP3_recovery.img")
         ElseIf ComboBox1.SelectedItem = "OnePlus 3T" Then
@@ -644,7 +649,7 @@ exit"
             ComboBox1.SelectedItem = ("OnePlus One")
         ElseIf statu = "A2001" Or statu = "A2003" Or statu = "A2005" Or statu = "ONE A2001" Or statu = "ONE A2003" Or statu = "ONE A2005" Then
             Label3.ForeColor = Color.Green
-            ComboBox1.SelectedItem = ("OnePlus 2")
+            ComboBox1.SelectedItem = ("OnePlus Two")
         ElseIf statu = "E1001" Or statu = "E1003" Or statu = "ONE E1001" Or statu = "ONE E1003" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("OnePlus X")

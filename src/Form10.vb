@@ -76,7 +76,7 @@ Public Class Form10
             recovery = "TWRP-3.0.2-OP3.img"
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0.2-1.28 OP3" Then
             recovery = "TWRP-3.0.2-1.28-OP3.img"
-        ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0.2 OP3 Garak" Then
+        ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0.2 OP3 Marlo" Then
             recovery = "TWRP-3.0.2-OP3-G.img"
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.1.0 OP3T" Then
             recovery = "TWRP-3.1.0-OP3T.img"
@@ -93,7 +93,7 @@ Public Class Form10
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0.2 OPT" Then
             recovery = "TWRP-3.0.2-OPT.img"
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0.1 by KLR OPT" Then
-            recovery = "TWRP-3.0.1-OPT-community.img"
+            recovery = "TWRP-3.0.1-OPT-quillmaker.img"
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0.0 OPT" Then
             recovery = "TWRP-3.0.0-OPT.img"
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0 by KM OPT" Then
@@ -136,7 +136,7 @@ Public Class Form10
             recovery = "TWRP-3.0.0-CN-LP3.img"
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.0.2 GS LP3" Then
             recovery = "TWRP-3.0.2-GS-LP3.img"
-        ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.1.0 LM2" Then
+        ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.1.0 CN LM2" Then
             recovery = "TWRP-3.1.0-LM2.img"
         ElseIf Form2.ComboBox1.SelectedItem = "TWRP 3.1.0 N4" Then
             recovery = "TWRP-3.1.0-N4.img"

@@ -933,7 +933,7 @@ Public Class Form3
 
             End Try
 
-            Shell("cmd.exe /kflash-all.bat & pause", AppWinStyle.NormalFocus, True)
+            Shell("cmd.exe /kcd " + directoryd + " & flash-all.bat & pause", AppWinStyle.NormalFocus, True)
         ElseIf ComboBox1.SelectedItem = "CM OS 12.1 STOCK BOOTLOGO" Then
             Try
                 IO.Compression.ZipFile.ExtractToDirectory(directoryd + rom, directoryd)
