@@ -1,12 +1,12 @@
 #!/usr/bin/env bash
 # Starts TOOL ALL IN ONE with the stand-ins of stubs/: under Xvfb, or on DISPLAY when one is set.
 # RUN (default ./run) holds the run: RUN/phone.txt is the phone, RUN/work the working folder.
-# SERVED (default stubs/served) is the folder the download servers serve.
+# TOOL_SERVED (default stubs/served) is the folder the download servers serve.
 set -e
 root=$(cd "$(dirname "$0")" && pwd)
 [ -f "$root/src/bin/Debug/net48/TOOLALLINONE.exe" ] || dotnet build "$root/TOOLALLINONE.slnx"
 RUN=$(mkdir -p "${RUN:-$root/run}" && cd "${RUN:-$root/run}" && pwd)
-SERVED=${SERVED:-$root/stubs/served}
+export TOOL_SERVED=${TOOL_SERVED:-$root/stubs/served}
 . "$root/stubs/stand-ins.sh"
 cd "$RUN/work"
 if [ -n "$DISPLAY" ]; then

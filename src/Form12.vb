@@ -8,9 +8,9 @@ Public Class Form12
     Dim glink As String = "https://dl.google.com/dl/android/aosp/"
     Dim basketlink As String = "https://basketbuild.com/uploads/devs/obtelor/Stock_Firmware/"
     ''' <summary>
-    ''' nome starts empty and only the CM OS branches set it, always to "bacon/". Every other branch
-    ''' builds base &amp; "" &amp; rom, so those files sit directly under their base URL. Because
-    ''' each window runs Load only once, nome is still empty whenever a non-CM branch is taken.
+    ''' nome is emptied at each Load and only the CM OS branches set it, always to "bacon/". Every
+    ''' other branch builds base &amp; "" &amp; rom, so those files sit directly under their base URL.
+    ''' The window is shown again for each download, so an earlier CM OS download must not leave it set.
     ''' </summary>
     Dim nome As String = ""
     ''' <summary>
@@ -37,6 +37,7 @@ Public Class Form12
     ''' changing the list afterwards does not affect a download already started.
     ''' </summary>
     Private Sub Form12_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        nome = ""
         If Form3.ComboBox1.SelectedItem = "CM OS 13 ZNH2KAS254" Then
             rom = "cm-13.1-ZNH2KAS254-bacon-signed-fastboot-d194f46bee.zip"
             nome = "bacon/"

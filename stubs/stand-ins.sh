@@ -1,11 +1,11 @@
 # Sourced by start.sh and test.sh: readies the stand-ins of this folder for one run of the program.
-# Needs RUN (the run's folder) and SERVED (the folder the web stand-in serves, laid out as HOST/PATH).
+# Needs RUN (the run's folder) and TOOL_SERVED (the folder the web stand-in serves, as HOST/PATH).
 # Makes RUN/work (the program's working folder, with adb.exe and fastboot.exe), RUN/bin (cmd.exe,
 # put first on PATH), RUN/home (the HOME of the run, which alone trusts the run's certificate
 # authority) and RUN/phone.txt (the phone, see phone/Phone.vb), then starts the web stand-in and
 # sets http_proxy to it.
 stubs=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
-mkdir -p "$RUN/work" "$RUN/bin" "$RUN/home" "$SERVED"
+mkdir -p "$RUN/work" "$RUN/bin" "$RUN/home" "$TOOL_SERVED"
 if [ ! -f "$RUN/server.pfx" ]; then
   openssl req -x509 -newkey rsa:2048 -nodes -keyout "$RUN/ca.key" -out "$RUN/ca.pem" -days 30 -subj "/CN=Stand-in CA" 2>/dev/null
   openssl req -newkey rsa:2048 -nodes -keyout "$RUN/server.key" -out "$RUN/server.csr" -subj "/CN=stand-in" 2>/dev/null
@@ -26,7 +26,7 @@ export PATH="$RUN/bin:$PATH"
 [ -f "$TOOL_PHONE" ] || printf '%s\n' mode=adb serial=0123456789ABCDEF "ro.product.model=Nexus 5X" \
   ro.product.device=bullhead unlocked=no > "$TOOL_PHONE"
 port=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
-mono "$stubs/web/bin/Debug/net48/web.exe" "$port" "$SERVED" "$RUN/server.pfx" stand-in > "$RUN/web.log" 2>&1 &
+mono "$stubs/web/bin/Debug/net48/web.exe" "$port" "$TOOL_SERVED" "$RUN/server.pfx" stand-in > "$RUN/web.log" 2>&1 &
 web_pid=$!
 trap 'kill $web_pid 2>/dev/null' EXIT
 export http_proxy=http://127.0.0.1:$port

@@ -1,8 +1,8 @@
 ' Stand-in for the phone and for the tools that talk to it, adb.exe and fastboot.exe. Copied under
 ' either name, it acts as that tool. The phone is a small text file named by the environment
 ' variable TOOL_PHONE, one "key=value" a line: mode (fastboot, adb, unauthorized, recovery or none),
-' serial, ro.product.model, ro.product.device and unlocked (yes or no). Each flash, boot, erase and
-' update is added to the file as a "done=" line.
+' serial, ro.product.model, ro.product.device and unlocked (yes or no). Each fastboot command that
+' the phone carries out (flash, boot, erase, update, lock, device-info...) is added as a "done=" line.
 Module Phone
     Private ReadOnly StateFile As String = Environment.GetEnvironmentVariable("TOOL_PHONE")
     Private State As List(Of String)
@@ -61,12 +61,11 @@ Module Phone
             Return 1
         End If
         Dim unlocked = Value("unlocked") = "yes"
+        Dim done = "done=" & String.Join(" ", args)
         If args.FirstOrDefault() = "-w" Then
             If Not unlocked Then Return Failed("Erase is not allowed in Lock State")
-            State.Add("done=erase userdata")
-            State.Add("done=erase cache")
             args.RemoveAt(0)
-            If args.Count = 0 Then Return Okay()
+            If args.Count = 0 Then Return Okay(done)
         End If
         Dim command = String.Join(" ", args.Take(2))
         Select Case command
@@ -99,13 +98,13 @@ Module Phone
                     Return 1
                 End If
                 Console.Error.WriteLine("Sending '" & If(verb = "flash", args(1), verb) & "' (" & (New FileInfo(image).Length \ 1024) & " KB)  OKAY [  0.010s]")
-                State.Add("done=" & String.Join(" ", args))
                 If verb = "boot" Then SetValue("mode", "recovery")
         End Select
-        Return Okay()
+        Return Okay(done)
     End Function
 
-    Function Okay() As Integer
+    Function Okay(done As String) As Integer
+        State.Add(done)
         Console.Error.WriteLine("OKAY [  0.010s]")
         Console.Error.WriteLine("Finished. Total time: 0.010s")
         Return 0
