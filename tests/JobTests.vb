@@ -124,8 +124,8 @@ Public Class JobTests
     <Fact>
     Sub UnlockBootloader_ZukFlashesTheOwnersUnlockImageThenUnlocks()
         SetPhone("fastboot", "ZUK Z2121", "z2_row", "no")
-        File.WriteAllText("unlock_bootloader.img", "unlock image")
         Run(Sub()
+                File.WriteAllText("unlock_bootloader.img", "unlock image")
                 MainWindow("ZUK Z2 PRO").Button2.PerformClick()
                 Dim unlock = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form13
                 Assert.True(unlock.Visible)
@@ -180,8 +180,8 @@ Public Class JobTests
     <Fact>
     Sub FlashTwrp_ManualModeFlashesAnyImage()
         SetPhone("fastboot")
-        File.WriteAllText("my recovery.img", "my recovery")
         Run(Sub()
+                File.WriteAllText("my recovery.img", "my recovery")
                 MainWindow("Generic Phone").Button6.PerformClick()
                 Dim flash = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form2
                 flash.ComboBox1.SelectedItem = "MANUAL MODE"
@@ -251,10 +251,11 @@ Public Class JobTests
         ServeZip("https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/Drivers/Drivers.zip", "DPInst_x64.exe", "installer", "DPInst_x86.exe", "installer")
         Serve("https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/Drivers/ZUK_UsbDriver_1.0.6.exe", "installer")
         Run(Sub()
+                Dim main = MainWindow(phone)
                 For Each file In Directory.GetFiles("Drivers")
                     IO.File.Delete(file)
                 Next
-                MainWindow(phone).Button1.PerformClick()
+                main.Button1.PerformClick()
                 Assert.True(File.Exists(Path.Combine("Drivers", installer)))
             End Sub)
     End Sub
@@ -277,17 +278,17 @@ Public Class JobTests
 
     <Fact>
     Sub Update_DownloadsTheNewVersionWhenVersionTxtDiffers()
-        Serve(Update & "Version.txt", "0.0.0.1")
-        Serve(Update & "TOOL_ALL_IN_ONE.zip", "new version")
         Try
             Run(Sub()
+                    Serve(Update & "Version.txt", "0.0.0.1")
+                    Serve(Update & "TOOL_ALL_IN_ONE.zip", "new version")
                     CloseMainWindow()
                     Dim main = MainWindow()
                     Assert.True(main.Button10.Enabled)
                     main.Button10.PerformClick()
-                    Dim update = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form5
-                    WaitFor(Function() update.Label1.Text = "Download Complete", "Download Complete")
-                    Assert.Equal("Saved in " & Path.GetFullPath("TOOL_ALL_IN_ONE.zip"), update.Label2.Text)
+                    Dim updater = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form5
+                    WaitFor(Function() updater.Label1.Text = "Download Complete", "Download Complete")
+                    Assert.Equal("Saved in " & Path.GetFullPath("TOOL_ALL_IN_ONE.zip"), updater.Label2.Text)
                     Assert.Equal("new version", File.ReadAllText("TOOL_ALL_IN_ONE.zip"))
                 End Sub)
         Finally

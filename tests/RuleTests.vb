@@ -40,8 +40,8 @@ Public Class RuleTests
     <Fact>
     Sub ImagePaths_AnythingButImgIsRefused()
         SetPhone("fastboot", "ZUK Z2121", "z2_row", "no")
-        File.WriteAllText("recovery.zip", "not an image")
         Run(Sub()
+                File.WriteAllText("recovery.zip", "not an image")
                 Dim main = MainWindow("ZUK Z2 PRO")
                 main.Button2.PerformClick()
                 TOOL_ALL_IN_ONE.My.MyProject.Forms.Form13.TextBox1.Text = Path.GetFullPath("recovery.zip")
@@ -59,8 +59,8 @@ Public Class RuleTests
     <Fact>
     Sub FlashRecovery_RefusedWhileTheBootloaderIsLocked()
         SetPhone("fastboot", unlocked:="no")
-        File.WriteAllText("locked.img", "recovery")
         Run(Sub()
+                File.WriteAllText("locked.img", "recovery")
                 MainWindow("Nexus 5X").Button6.PerformClick()
                 Dim flash = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form2
                 flash.ComboBox1.SelectedItem = "MANUAL MODE"

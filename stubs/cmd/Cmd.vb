@@ -34,7 +34,7 @@ Module Cmd
         While i < lines.Length
             Dim text = lines(i).Trim()
             i += 1
-            If text = "" OrElse text.StartsWith(":") OrElse text.ToLower().StartsWith("rem ") Then Continue While
+            If text = "" OrElse text.StartsWith(":") Then Continue While
             Run(Expand(text), output, lines)
             If JumpTo IsNot Nothing Then
                 i = Array.FindIndex(lines, Function(l) l.Trim().ToLower() = ":" & JumpTo.ToLower()) + 1
@@ -46,8 +46,7 @@ Module Cmd
 
     ''' <summary>Replaces each %name% with the variable's value; an unknown one becomes empty.</summary>
     Function Expand(line As String) As String
-        Return Regex.Replace(line, "%([^%\s]+)%",
-            Function(m) If(m.Groups(1).Value.ToUpper() = "ERRORLEVEL", ErrorLevel.ToString(), If(Environment.GetEnvironmentVariable(m.Groups(1).Value), "")))
+        Return Regex.Replace(line, "%([^%\s]+)%", Function(m) If(Environment.GetEnvironmentVariable(m.Groups(1).Value), ""))
     End Function
 
     ''' <summary>Runs one line: a for or if takes the rest of the line, else a chain of &amp; and ||.</summary>
@@ -137,7 +136,7 @@ Module Cmd
                 Else
                     output.WriteLine(If(rest = "", "ECHO is off.", command.Substring(5)))
                 End If
-            Case "title", "rem", "cls"
+            Case "title"
             Case "set"
                 Dim equals = rest.IndexOf("="c)
                 If equals > 0 Then Environment.SetEnvironmentVariable(rest.Substring(0, equals), If(equals + 1 < rest.Length, rest.Substring(equals + 1), Nothing))
