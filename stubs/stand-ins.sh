@@ -24,7 +24,7 @@ install -m 755 "$stubs/phone/bin/Debug/net48/phone.exe" "$RUN/work/adb.exe"
 install -m 755 "$stubs/phone/bin/Debug/net48/phone.exe" "$RUN/work/fastboot.exe"
 export PATH="$RUN/bin:$PATH"
 [ -f "$TOOL_PHONE" ] || printf '%s\n' mode=adb serial=0123456789ABCDEF "ro.product.model=Nexus 5X" \
-  ro.product.device=bullhead unlocked=no > "$TOOL_PHONE"
+  ro.product.device=bullhead unlocked=yes > "$TOOL_PHONE"
 port=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
 mono "$stubs/web/bin/Debug/net48/web.exe" "$port" "$TOOL_SERVED" "$RUN/server.pfx" stand-in > "$RUN/web.log" 2>&1 &
 web_pid=$!

@@ -13,12 +13,12 @@ Module Cmd
         Dim switchLetter = If(line.Length >= 2 AndAlso line(0) = "/"c, Char.ToLower(line(1)), " "c)
         If switchLetter = "c"c OrElse switchLetter = "k"c Then line = line.Substring(2) Else line = ""
         Try
-            Run(Expand(line), Console.Out, Nothing)
+            Run(Expand(line), Console.Out, False)
             ' /k keeps reading commands until its input ends.
             If switchLetter = "k"c Then
                 Dim more = Console.In.ReadLine()
                 While more IsNot Nothing
-                    Run(Expand(more), Console.Out, Nothing)
+                    Run(Expand(more), Console.Out, False)
                     more = Console.In.ReadLine()
                 End While
             End If
@@ -35,7 +35,7 @@ Module Cmd
             Dim text = lines(i).Trim()
             i += 1
             If text = "" OrElse text.StartsWith(":") Then Continue While
-            Run(Expand(text), output, lines)
+            Run(Expand(text), output, True)
             If JumpTo IsNot Nothing Then
                 i = Array.FindIndex(lines, Function(l) l.Trim().ToLower() = ":" & JumpTo.ToLower()) + 1
                 JumpTo = Nothing
@@ -50,17 +50,17 @@ Module Cmd
     End Function
 
     ''' <summary>Runs one line: a for or if takes the rest of the line, else a chain of &amp; and ||.</summary>
-    Sub Run(line As String, output As TextWriter, batch As String())
+    Sub Run(line As String, output As TextWriter, inBatch As Boolean)
         line = line.Trim()
         If line.StartsWith("@") Then line = line.Substring(1).Trim()
         Dim lower = line.ToLower()
         If lower.StartsWith("for ") Then
-            RunFor(line, output, batch)
+            RunFor(line, output, inBatch)
             Return
         End If
         If lower.StartsWith("if ") Then
             Dim condition = Regex.Match(line, "^if\s+(""[^""]*""|\S*?)==(""[^""]*""|\S*)\s+(.*)$", RegexOptions.IgnoreCase)
-            If condition.Success AndAlso condition.Groups(1).Value = condition.Groups(2).Value Then Run(condition.Groups(3).Value, output, batch)
+            If condition.Success AndAlso condition.Groups(1).Value = condition.Groups(2).Value Then Run(condition.Groups(3).Value, output, inBatch)
             Return
         End If
         Dim onlyIfFailed = False
@@ -70,7 +70,7 @@ Module Cmd
             ElseIf part = "||" Then
                 onlyIfFailed = True
             ElseIf Not onlyIfFailed OrElse ErrorLevel <> 0 Then
-                RunSimple(part, output, batch)
+                RunSimple(part, output, inBatch)
                 If JumpTo IsNot Nothing Then Return
             End If
         Next
@@ -110,7 +110,7 @@ Module Cmd
     End Function
 
     ''' <summary>Runs one command with its > or >> redirection.</summary>
-    Sub RunSimple(command As String, output As TextWriter, batch As String())
+    Sub RunSimple(command As String, output As TextWriter, inBatch As Boolean)
         If command = "" Then Return
         Dim redirect = Regex.Match(command, "(>>?)\s*(""[^""]+""|\S+)\s*$")
         If redirect.Success Then
@@ -118,14 +118,14 @@ Module Cmd
             command = command.Substring(0, redirect.Index)
             If target.ToLower() = "nul" Then target = "/dev/null"
             Using file As New StreamWriter(target, redirect.Groups(1).Value = ">>")
-                RunCommand(command, file, batch)
+                RunCommand(command, file, inBatch)
             End Using
         Else
-            RunCommand(command, output, batch)
+            RunCommand(command, output, inBatch)
         End If
     End Sub
 
-    Sub RunCommand(command As String, output As TextWriter, batch As String())
+    Sub RunCommand(command As String, output As TextWriter, inBatch As Boolean)
         Dim name = Regex.Match(command, "^[^\s.]*").Value.ToLower()
         Dim rest = command.Substring(name.Length).Trim()
         Select Case name
@@ -141,7 +141,7 @@ Module Cmd
                 Dim equals = rest.IndexOf("="c)
                 If equals > 0 Then Environment.SetEnvironmentVariable(rest.Substring(0, equals), If(equals + 1 < rest.Length, rest.Substring(equals + 1), Nothing))
             Case "goto"
-                If batch IsNot Nothing Then JumpTo = rest.TrimStart(":"c).Trim()
+                If inBatch Then JumpTo = rest.TrimStart(":"c).Trim()
             Case "exit"
                 Throw Exited
             Case "del"
@@ -173,7 +173,7 @@ Module Cmd
     End Sub
 
     ''' <summary>for /f ["delims=… tokens=…"] %%a in ('command') or ("string") do command</summary>
-    Sub RunFor(line As String, output As TextWriter, batch As String())
+    Sub RunFor(line As String, output As TextWriter, inBatch As Boolean)
         Dim parts = Regex.Match(line, "^for\s+/f\s+(""[^""]*""\s+)?%%?(\w)\s+in\s+\((.*)\)\s+do\s+(.*)$", RegexOptions.IgnoreCase)
         If Not parts.Success Then
             Console.Error.WriteLine("The syntax of the command is incorrect.")
@@ -191,7 +191,7 @@ Module Cmd
         Dim text As String
         If source.StartsWith("'") Then
             Dim captured As New StringWriter
-            Run(source.Trim("'"c), captured, batch)
+            Run(source.Trim("'"c), captured, inBatch)
             text = captured.ToString()
         Else
             text = source.Trim(""""c)
@@ -204,7 +204,7 @@ Module Cmd
                 Dim variable = ChrW(AscW(letter) + t)
                 body = body.Replace("%%" & variable, If(tokens(t) <= fields.Length, fields(tokens(t) - 1), ""))
             Next
-            Run(body, output, batch)
+            Run(body, output, inBatch)
             If JumpTo IsNot Nothing Then Return
         Next
     End Sub
