@@ -270,7 +270,7 @@ Public Class JobTests
                 Dim delete = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form7
                 delete.ComboBox1.SelectedItem = "TWRP Recovery"
                 delete.Button1.PerformClick()
-                WaitFor(Function() Messages.Contains("Delete Complete!!"), "Delete Complete!!")
+                Assert.Equal({"Delete Complete!!"}, Messages)
                 Assert.False(File.Exists(Path.Combine("TWRP_recovery", "N5X", "old.img")))
                 Assert.True(Directory.Exists(Path.Combine("TWRP_recovery", "N5X")))
             End Sub)

@@ -106,8 +106,7 @@ Public Class RuleTests
         Run(Sub()
                 TOOL_ALL_IN_ONE.My.MyProject.Forms.Form7.Show()
                 TOOL_ALL_IN_ONE.My.MyProject.Forms.Form7.Button1.PerformClick()
-                WaitFor(Function() Messages.Count = 1, "a message")
-                Assert.Equal("No item selected, please choose an item", Messages(0))
+                Assert.Equal({"No item selected, please choose an item"}, Messages)
             End Sub)
     End Sub
 End Class
