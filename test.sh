@@ -8,5 +8,8 @@ runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.
 RUN=$(mktemp -d)
 export TOOL_SERVED=$RUN/served
 . "$root/stubs/stand-ins.sh"
+# The tests run in the runner's process, whose settings read the .exe.config beside it: give it the program's.
+cp -r "$(dirname "$runner")" "$RUN/runner"
+cp "$root/src/bin/Debug/net48/TOOLALLINONE.exe.config" "$RUN/runner/xunit.console.exe.config"
 cd "$RUN/work"
-xvfb-run -a mono "$runner" "$root/tests/bin/Debug/net48/TOOLALLINONE.Tests.dll" -noappdomain -parallel none "$@" < /dev/null
+xvfb-run -a mono "$RUN/runner/xunit.console.exe" "$root/tests/bin/Debug/net48/TOOLALLINONE.Tests.dll" -noappdomain -parallel none "$@" < /dev/null

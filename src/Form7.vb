@@ -22,7 +22,7 @@ Public Class Form7
         ElseIf ComboBox1.SelectedItem = "TWRP Recovery" Then
             My.Computer.FileSystem.DeleteDirectory("TWRP_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             ' CreateDirectory also creates missing parents, so this line brings back TWRP_recovery
-            ' itself. The same 15 device codes appear under every root, so keep the lists in step.
+            ' itself. The same 15 device codes appear under every root (TWRP_recovery also has ZE), so keep the lists in step.
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N6")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N6P")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\OPO")
@@ -35,6 +35,7 @@ Public Class Form7
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZZ1")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZZ2")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZZ2P")
+            My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZE")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N4")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\LP3")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\LM2")
@@ -98,6 +99,7 @@ Public Class Form7
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZZ1")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZZ2")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZZ2P")
+            My.Computer.FileSystem.CreateDirectory("TWRP_recovery\ZE")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N4")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\LP3")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\LM2")

@@ -260,19 +260,22 @@ Public Class JobTests
             End Sub)
     End Sub
 
-    <Fact>
-    Sub DeleteDownloadedFiles_EmptiesTheCategoryFromAdvancedOptions()
+    <Theory>
+    <InlineData("TWRP Recovery")>
+    <InlineData("All")>
+    Sub DeleteDownloadedFiles_EmptiesTheCategoryFromAdvancedOptions(category As String)
         Run(Sub()
                 Dim main = MainWindow()
                 File.WriteAllText(Path.Combine("TWRP_recovery", "N5X", "old.img"), "old")
                 main.Button7.PerformClick()
                 TOOL_ALL_IN_ONE.My.MyProject.Forms.Form6.Button1.PerformClick()
                 Dim delete = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form7
-                delete.ComboBox1.SelectedItem = "TWRP Recovery"
+                delete.ComboBox1.SelectedItem = category
                 delete.Button1.PerformClick()
                 Assert.Equal({"Delete Complete!!"}, Messages)
                 Assert.False(File.Exists(Path.Combine("TWRP_recovery", "N5X", "old.img")))
                 Assert.True(Directory.Exists(Path.Combine("TWRP_recovery", "N5X")))
+                Assert.True(Directory.Exists(Path.Combine("TWRP_recovery", "ZE")))
             End Sub)
     End Sub
 
@@ -302,8 +305,7 @@ Public Class JobTests
         Run(Sub()
                 Dim main = MainWindow("OnePlus Two")
                 main.Close()
-                TOOL_ALL_IN_ONE.My.MySettingsProperty.Settings.Reload()
-                Assert.Equal(4, TOOL_ALL_IN_ONE.My.MySettingsProperty.Settings.ComboSelectedIndex)
+                Assert.Equal(4, New TOOL_ALL_IN_ONE.My.MySettings().ComboSelectedIndex)
                 Assert.Equal("OnePlus Two", MainWindow().ComboBox1.SelectedItem)
             End Sub)
     End Sub
