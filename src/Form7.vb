@@ -22,7 +22,8 @@ Public Class Form7
         ElseIf ComboBox1.SelectedItem = "TWRP Recovery" Then
             My.Computer.FileSystem.DeleteDirectory("TWRP_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             ' CreateDirectory also creates missing parents, so this line brings back TWRP_recovery
-            ' itself. The same 15 device codes appear under every root (TWRP_recovery also has ZE), so keep the lists in step.
+            ' itself. The same 15 device codes appear under every root, and TWRP_recovery also has ZE,
+            ' so keep the lists in step.
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N6")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N6P")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\OPO")
