@@ -54,19 +54,24 @@ exit"
             Dim response As Net.HttpWebResponse
             Dim reader As StreamReader
             Dim containerText As String
-            request = WebRequest.Create("http://tool-server.example/TOOLALLINONE2/Version.txt")
-            response = request.GetResponse()
-            reader = New StreamReader(response.GetResponseStream())
-            containerText = reader.ReadToEnd()
-            If containerText.Contains(My.Application.Info.Version.ToString) = True Then
-                Button10.Enabled = False
-                Button10.Text = "No Update Avaible"
-            Else
-                Button10.Enabled = True
-                Button10.Text = "Update Avaible"
-                Button10.ForeColor = Color.DarkGreen
-                Button10.Font = New Font("Microsoft Sans Serif", 9.5, FontStyle.Bold)
-            End If
+            ' An update server that cannot be reached leaves the button as the designer made it.
+            Try
+                request = WebRequest.Create("http://tool-server.example/TOOLALLINONE2/Version.txt")
+                response = request.GetResponse()
+                reader = New StreamReader(response.GetResponseStream())
+                containerText = reader.ReadToEnd()
+                response.Close()
+                If containerText.Contains(My.Application.Info.Version.ToString) = True Then
+                    Button10.Enabled = False
+                    Button10.Text = "No Update Avaible"
+                Else
+                    Button10.Enabled = True
+                    Button10.Text = "Update Avaible"
+                    Button10.ForeColor = Color.DarkGreen
+                    Button10.Font = New Font("Microsoft Sans Serif", 9.5, FontStyle.Bold)
+                End If
+            Catch ex As WebException
+            End Try
         End If
         'CARICAMENTO STATO COMBOBOX
         Try
@@ -483,7 +488,7 @@ exit"
         If File.Exists(recovery) Then
         Else
             If My.Computer.Network.IsAvailable Then
-                Form8.ShowDialog()
+                If Form8.ShowDialog() <> DialogResult.OK Then Exit Sub
             Else
                 MsgBox("No computer network Available!!!")
                 Exit Sub

@@ -17,6 +17,7 @@ Public Class Form10
         ' empty string, so this check catches both cases.
         If Form1.ComboBox1.SelectedItem = "" Then
             MsgBox("No phone selected!!")
+            Me.Close()
             Exit Sub
         End If
         ' Each model maps to a relative folder that must already exist, since the download does
@@ -59,6 +60,7 @@ Public Class Form10
         ' reported only once a phone has been chosen.
         If Form2.ComboBox1.SelectedItem = "" Then
             MsgBox("No recovery selected!!!")
+            Me.Close()
             Exit Sub
         End If
         ' Each entry maps to a file name that is used both as the name on the server and as the
@@ -200,10 +202,18 @@ Public Class Form10
 
     Private Sub downloader_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
         ' This event fires on success, failure and cancellation alike, and the form closes in each
-        ' case.
+        ' case. A failed download is reported, and what it left is deleted so that a later flash does
+        ' not take it for the image; Abort tells Form2 to flash nothing.
         ProgressBar1.Value = 0
-        ' The form has no border or close button, so this is the only place it closes itself. If
-        ' either check in Load exits early, no download starts and this handler never runs.
+        If e.Error IsNot Nothing Then
+            MsgBox("Download Failed!!! " & e.Error.Message)
+            If IO.File.Exists(directory & recovery) Then IO.File.Delete(directory & recovery)
+            Me.DialogResult = DialogResult.Abort
+        Else
+            Me.DialogResult = DialogResult.OK
+        End If
+        ' The form has no border or close button, so it closes itself here, or in Load when either
+        ' check there exits early and no download starts.
         Me.Close()
     End Sub
 End Class

@@ -23,6 +23,10 @@ Public Class Form11
 
     Private Sub downloader_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
         ProgressBar1.Value = 0
+        If e.Error IsNot Nothing Then
+            MsgBox("Download Failed!!! " & e.Error.Message)
+            If IO.File.Exists("Drivers\" & driver) Then IO.File.Delete("Drivers\" & driver)
+        End If
         Me.Close()
     End Sub
 End Class

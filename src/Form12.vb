@@ -573,7 +573,7 @@ Public Class Form12
             completelink = glink & nome & rom
         ElseIf Form3.ComboBox1.SelectedItem = "N6P 6.0.0 (MMB29N)" Then
             rom = "angler-mmb29n-factory-63f8243f.zip"
-            directoryd = "Factory_image\"
+            directoryd = "Factory_image\N6P\"
             completelink = glink & nome & rom
         ElseIf Form3.ComboBox1.SelectedItem = "N6P 6.0.0 (MDB08M)" Then
             rom = "angler-mdb08m-factory-5690aabf.zip"
@@ -624,10 +624,19 @@ Public Class Form12
     End Sub
     ''' <summary>
     ''' WebClient raises this event once, whether the download finished, failed or was cancelled.
-    ''' This handler treats all three cases the same way and closes the window.
+    ''' This handler closes the window in all three cases. A failed download is reported, and what
+    ''' it left is deleted so that a later flash does not take it for the image; Abort tells Form3
+    ''' to flash nothing.
     ''' </summary>
     Private Sub downloader_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
         ProgressBar1.Value = 0
+        If e.Error IsNot Nothing Then
+            MsgBox("Download Failed!!! " & e.Error.Message)
+            If IO.File.Exists(directoryd & rom) Then IO.File.Delete(directoryd & rom)
+            Me.DialogResult = DialogResult.Abort
+        Else
+            Me.DialogResult = DialogResult.OK
+        End If
         ' The form has no border, title bar or close box, so this call is the usual way the window
         ' goes away.
         Me.Close()

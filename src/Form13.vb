@@ -6,7 +6,7 @@ Public Class Form13
     Dim virgolette As String = """"
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        If IO.Path.GetExtension(TextBox1.Text) <> ".img" Then
+        If IO.Path.GetExtension(TextBox1.Text).ToLower <> ".img" Then
             MsgBox("You can only flash .img file")
             Exit Sub
         End If

@@ -145,8 +145,8 @@ Public Class Form2
 
         ' Manual mode flashes the path from TextBox1, shows no Form9 and leaves this form open.
         If Me.ComboBox1.SelectedItem = "MANUAL MODE" Then
-            ' The comparison is case-sensitive, so a name such as "C:\r.IMG" is refused.
-            If IO.Path.GetExtension(TextBox1.Text) <> ".img" Then
+            ' The comparison ignores case, as the dialog's filter does, so "C:\r.IMG" is taken too.
+            If IO.Path.GetExtension(TextBox1.Text).ToLower <> ".img" Then
                 MsgBox("You can only flash .img file")
             Else
                 percorso = TextBox1.Text
@@ -329,11 +329,12 @@ Public Class Form2
                         recovery = "TWRP-2.8.7-N6P.img"
                     End If
                     ' When the file is missing, Form10 is shown only if a network is available.
-                    ' Once Form10 closes, the flash goes ahead on the same path.
+                    ' Once Form10 closes, the flash goes ahead on the same path, unless the
+                    ' download failed.
                     If System.IO.File.Exists(Directory & recovery) Then
                     Else
                         If My.Computer.Network.IsAvailable Then
-                            Form10.ShowDialog()
+                            If Form10.ShowDialog() <> DialogResult.OK Then Exit Sub
                         Else
                             MsgBox("No computer network Available!!!")
                             Exit Sub

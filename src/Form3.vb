@@ -880,7 +880,7 @@ Public Class Form3
 
         ElseIf ComboBox1.SelectedItem = "N6P 6.0.0 (MMB29N)" Then
             rom = "angler-mmb29n-factory-63f8243f.zip"
-            directoryd = "Factory_image\"
+            directoryd = "Factory_image\N6P\"
             directoryg = "angler-mmb29n\"
             rom2 = "image-angler-mmb29n.zip"
         ElseIf ComboBox1.SelectedItem = "N6P 6.0.0 (MDB08M)" Then
@@ -915,7 +915,7 @@ Public Class Form3
 
         Else
             If My.Computer.Network.IsAvailable Then
-                Form12.ShowDialog()
+                If Form12.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             Else
                 MsgBox("No computer network Available!!!")
@@ -928,6 +928,9 @@ Public Class Form3
         If ComboBox1.SelectedItem = "ZUK Z1 FACTORY IMAGE" Then
             Try
                 IO.Compression.ZipFile.ExtractToDirectory(directoryd + rom, directoryd)
+            Catch ex As IO.InvalidDataException
+                MsgBox("The image is damaged!!! " & ex.Message)
+                Exit Sub
             Catch
 
 
@@ -937,6 +940,9 @@ Public Class Form3
         ElseIf ComboBox1.SelectedItem = "CM OS 12.1 STOCK BOOTLOGO" Then
             Try
                 IO.Compression.ZipFile.ExtractToDirectory(directoryd + rom, directoryd)
+            Catch ex As IO.InvalidDataException
+                MsgBox("The image is damaged!!! " & ex.Message)
+                Exit Sub
             Catch
 
 
@@ -951,6 +957,9 @@ Public Class Form3
                 My.Computer.FileSystem.CopyFile("adb.exe", directoryd + directoryg + "adb.exe")
                 My.Computer.FileSystem.CopyFile("AdbWinApi.dll", directoryd + directoryg + "AdbWinApi.dll")
                 My.Computer.FileSystem.CopyFile("AdbWinUsbApi.dll", directoryd + directoryg + "AdbWinUsbApi.dll")
+            Catch ex As IO.InvalidDataException
+                MsgBox("The image is damaged!!! " & ex.Message)
+                Exit Sub
             Catch
 
 
@@ -968,6 +977,9 @@ Public Class Form3
                 My.Computer.FileSystem.CopyFile("adb.exe", directoryd + "adb.exe")
                 My.Computer.FileSystem.CopyFile("AdbWinApi.dll", directoryd + "AdbWinApi.dll")
                 My.Computer.FileSystem.CopyFile("AdbWinUsbApi.dll", directoryd + "AdbWinUsbApi.dll")
+            Catch ex As IO.InvalidDataException
+                MsgBox("The image is damaged!!! " & ex.Message)
+                Exit Sub
             Catch
 
 

@@ -13,14 +13,13 @@ Public Class Form7
         ' Each literal must match a ComboBox1 item text in the designer exactly, spelling
         ' included, or its branch never runs.
         If ComboBox1.SelectedItem = "Drivers" Then
-            ' Removes the folder and everything in it. The path is relative to the current working
-            ' directory. DeleteDirectory throws if the folder is missing, so the recreate step
-            ' below is skipped in that case.
-            My.Computer.FileSystem.DeleteDirectory("Drivers", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            ' Removes the folder and everything in it, if it is there. The path is relative to the
+            ' current working directory.
+            If My.Computer.FileSystem.DirectoryExists("Drivers") Then My.Computer.FileSystem.DeleteDirectory("Drivers", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             My.Computer.FileSystem.CreateDirectory("Drivers")
             MsgBox("Delete Complete!!")
         ElseIf ComboBox1.SelectedItem = "TWRP Recovery" Then
-            My.Computer.FileSystem.DeleteDirectory("TWRP_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists("TWRP_recovery") Then My.Computer.FileSystem.DeleteDirectory("TWRP_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             ' CreateDirectory also creates missing parents, so this line brings back TWRP_recovery
             ' itself. The same 15 device codes appear under every root, and TWRP_recovery also has ZE,
             ' so keep the lists in step.
@@ -42,7 +41,7 @@ Public Class Form7
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\LM2")
             MsgBox("Delete Complete!!")
         ElseIf ComboBox1.SelectedItem = "Stock Reocvery" Then
-            My.Computer.FileSystem.DeleteDirectory("Stock_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists("Stock_recovery") Then My.Computer.FileSystem.DeleteDirectory("Stock_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             ' Form8 downloads into these Stock_recovery subfolders. A code dropped here leaves
             ' that phone's download with no target folder.
             My.Computer.FileSystem.CreateDirectory("Stock_recovery\N6")
@@ -62,7 +61,7 @@ Public Class Form7
             My.Computer.FileSystem.CreateDirectory("Stock_recovery\LM2")
             MsgBox("Delete Complete!!")
         ElseIf ComboBox1.SelectedItem = "Factory Image" Then
-            My.Computer.FileSystem.DeleteDirectory("Factory_image", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists("Factory_image") Then My.Computer.FileSystem.DeleteDirectory("Factory_image", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             ' The order of the subfolders does not matter here (ZZ2P comes before ZZ2), since each
             ' call is independent.
             My.Computer.FileSystem.CreateDirectory("Factory_image\N6")
@@ -82,12 +81,12 @@ Public Class Form7
             My.Computer.FileSystem.CreateDirectory("Factory_image\LM2")
             MsgBox("Delete Complete!!")
         ElseIf ComboBox1.SelectedItem = "All" Then
-            ' All four deletes run before any folder is recreated. If one throws, the later
-            ' deletes and every recreate are skipped.
-            My.Computer.FileSystem.DeleteDirectory("Drivers", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
-            My.Computer.FileSystem.DeleteDirectory("TWRP_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
-            My.Computer.FileSystem.DeleteDirectory("Stock_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
-            My.Computer.FileSystem.DeleteDirectory("Factory_image", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            ' All four deletes run before any folder is recreated. A folder that is missing is
+            ' skipped, and recreated with the others.
+            If My.Computer.FileSystem.DirectoryExists("Drivers") Then My.Computer.FileSystem.DeleteDirectory("Drivers", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists("TWRP_recovery") Then My.Computer.FileSystem.DeleteDirectory("TWRP_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists("Stock_recovery") Then My.Computer.FileSystem.DeleteDirectory("Stock_recovery", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
+            If My.Computer.FileSystem.DirectoryExists("Factory_image") Then My.Computer.FileSystem.DeleteDirectory("Factory_image", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N6")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\N6P")
             My.Computer.FileSystem.CreateDirectory("TWRP_recovery\OPO")

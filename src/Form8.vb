@@ -14,6 +14,7 @@ Public Class Form8
     Private Sub Form8_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Form1.ComboBox1.SelectedItem = "" Then
             MsgBox("No phone selected!!")
+            Me.Close()
             Exit Sub
         End If
 
@@ -49,8 +50,17 @@ Public Class Form8
     End Sub
 
     Private Sub downloader_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
-        ' Raised on success, failure and cancellation alike.
+        ' Raised on success, failure and cancellation alike. A failed download is reported, and what
+        ' it left is deleted so that a later flash does not take it for the image; Abort tells Form1
+        ' to flash nothing.
         ProgressBar1.Value = 0
+        If e.Error IsNot Nothing Then
+            MsgBox("Download Failed!!! " & e.Error.Message)
+            If IO.File.Exists(directory + recovery) Then IO.File.Delete(directory + recovery)
+            Me.DialogResult = DialogResult.Abort
+        Else
+            Me.DialogResult = DialogResult.OK
+        End If
         Me.Close()
     End Sub
 

@@ -8,27 +8,34 @@ Public Class JobTests
         If TOOL_ALL_IN_ONE.My.MyProject.Forms.Form1.Visible Then TOOL_ALL_IN_ONE.My.MyProject.Forms.Form1.Close()
     End Sub
 
-    <Fact>
-    Sub Start_ShowsTheMainWindowMakesTheFoldersAndChecksUpdateDeviceAndModel()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Sub Start_ShowsTheMainWindowMakesTheFoldersAndChecksUpdateDeviceAndModel(updateServerAnswers As Boolean)
         SetPhone("adb")
-        Run(Sub()
-                CloseMainWindow()
-                If Directory.Exists("Factory_image") Then Directory.Delete("Factory_image", True)
-                Dim application = TOOL_ALL_IN_ONE.My.MyProject.Application
-                application.GetType().GetMethod("OnCreateMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(application, Nothing)
-                Dim created = application.GetType().GetProperty("MainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(application)
-                Dim main = MainWindow()
-                Assert.Same(created, main)
-                Assert.Equal("TOOL ALL IN ONE", main.Text)
-                Assert.Equal(17, main.ComboBox1.Items.Count)
-                Assert.StartsWith("Unlock or lock the bootloader", main.Label2.Text)
-                Assert.True(Directory.Exists(Path.Combine("Factory_image", "OPO")))
-                Assert.True(Directory.Exists(Path.Combine("TWRP_recovery", "N5X")))
-                Assert.True(Directory.Exists(Path.Combine("Stock_recovery", "ZZ1")))
-                Assert.Equal("No Update Avaible", main.Button10.Text)
-                Assert.Equal("Adb device ready", main.Label1.Text)
-                Assert.Equal("Nexus 5X", main.ComboBox1.SelectedItem)
-            End Sub)
+        If Not updateServerAnswers Then Serve(Update & "Version.txt", Nothing)
+        Try
+            Run(Sub()
+                    CloseMainWindow()
+                    If Directory.Exists("Factory_image") Then Directory.Delete("Factory_image", True)
+                    Dim application = TOOL_ALL_IN_ONE.My.MyProject.Application
+                    application.GetType().GetMethod("OnCreateMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(application, Nothing)
+                    Dim created = application.GetType().GetProperty("MainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(application)
+                    Dim main = MainWindow()
+                    Assert.Same(created, main)
+                    Assert.Equal("TOOL ALL IN ONE", main.Text)
+                    Assert.Equal(17, main.ComboBox1.Items.Count)
+                    Assert.StartsWith("Unlock or lock the bootloader", main.Label2.Text)
+                    Assert.True(Directory.Exists(Path.Combine("Factory_image", "OPO")))
+                    Assert.True(Directory.Exists(Path.Combine("TWRP_recovery", "N5X")))
+                    Assert.True(Directory.Exists(Path.Combine("Stock_recovery", "ZZ1")))
+                    Assert.Equal("No Update Avaible", main.Button10.Text)
+                    Assert.Equal("Adb device ready", main.Label1.Text)
+                    Assert.Equal("Nexus 5X", main.ComboBox1.SelectedItem)
+                End Sub)
+        Finally
+            ServeThisVersion()
+        End Try
     End Sub
 
     <Theory>
@@ -213,14 +220,17 @@ Public Class JobTests
         flash.Close()
     End Sub
 
-    <Fact>
-    Sub FlashFactoryImage_NexusDownloadsExtractsAndRunsItsFlashAll()
+    <Theory>
+    <InlineData("Nexus 5X", "N5X 7.1.1 (N4F26I)", "N5X", "bullhead-n4f26i-factory-03896e0a.zip", "bullhead-n4f26i")>
+    <InlineData("Nexus 6P", "N6P 6.0.0 (MMB29N)", "N6P", "angler-mmb29n-factory-63f8243f.zip", "angler-mmb29n")>
+    Sub FlashFactoryImage_NexusDownloadsExtractsAndRunsItsFlashAll(phone As String, firmware As String, device As String, zip As String, folder As String)
         SetPhone("fastboot")
-        ServeZip("https://dl.google.com/dl/android/aosp/bullhead-n4f26i-factory-03896e0a.zip",
-                 "bullhead-n4f26i/flash-all.bat", "@echo off" & vbCrLf & "fastboot flash bootloader bootloader-bullhead.img" & vbCrLf & "fastboot reboot-bootloader" & vbCrLf,
-                 "bullhead-n4f26i/bootloader-bullhead.img", "bootloader")
-        Run(Sub() FlashFactoryImage("Nexus 5X", "N5X 7.1.1 (N4F26I)"))
-        Assert.Equal({"-w", "flash bootloader bootloader-bullhead.img", "reboot-bootloader"}, PhoneDone())
+        ServeZip("https://dl.google.com/dl/android/aosp/" & zip,
+                 folder & "/flash-all.bat", "@echo off" & vbCrLf & "fastboot flash bootloader bootloader.img" & vbCrLf & "fastboot reboot-bootloader" & vbCrLf,
+                 folder & "/bootloader.img", "bootloader")
+        Run(Sub() FlashFactoryImage(phone, firmware))
+        Assert.Equal({"-w", "flash bootloader bootloader.img", "reboot-bootloader"}, PhoneDone())
+        Assert.True(File.Exists(Path.Combine("Factory_image", device, folder, "bootloader.img")))
     End Sub
 
     <Fact>
@@ -261,12 +271,13 @@ Public Class JobTests
     End Sub
 
     <Theory>
-    <InlineData("TWRP Recovery")>
-    <InlineData("All")>
-    Sub DeleteDownloadedFiles_EmptiesTheCategoryFromAdvancedOptions(category As String)
+    <InlineData("TWRP Recovery", Nothing)>
+    <InlineData("All", "Stock_recovery")>
+    Sub DeleteDownloadedFiles_EmptiesTheCategoryFromAdvancedOptions(category As String, missingFolder As String)
         Run(Sub()
                 Dim main = MainWindow()
                 File.WriteAllText(Path.Combine("TWRP_recovery", "N5X", "old.img"), "old")
+                If missingFolder IsNot Nothing Then Directory.Delete(missingFolder, True)
                 main.Button7.PerformClick()
                 TOOL_ALL_IN_ONE.My.MyProject.Forms.Form6.Button1.PerformClick()
                 Dim delete = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form7

@@ -71,21 +71,40 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Sub Downloads_AFileTheServerLacksEndsTheDownloadWindow()
+    Sub Downloads_AFileTheServerLacksIsReportedAndNotFlashed()
         SetPhone("fastboot")
         Serve("https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/TWRP/TWRP-2.8.7-N5X.img", Nothing)
+        Serve("https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/Drivers/Drivers.zip", Nothing)
         Serve("http://tool-server.example/TOOLALLINONE2/TOOL_ALL_IN_ONE.zip", Nothing)
         Run(Sub()
                 MainWindow("Nexus 5X").Button6.PerformClick()
                 Dim flash = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form2
                 flash.ComboBox1.SelectedItem = "TWRP 2.8.7 N5X"
                 flash.Button1.PerformClick()
-                Assert.False(flash.Visible)
-                Assert.Equal(0, New FileInfo(Path.Combine("TWRP_recovery", "N5X", "TWRP-2.8.7-N5X.img")).Length)
+                Assert.True(flash.Visible)
+                MainWindow("OnePlus X").Button8.PerformClick()
+                JobTests.FlashFactoryImage("Nexus 6P", "N6P 6.0.0 (MDB08M)")
+                Assert.Empty(PhoneDone())
+                File.Delete(Path.Combine("Drivers", "Drivers.zip"))
+                MainWindow("Generic Phone").Button1.PerformClick()
+                Assert.Equal(4, Messages.Where(Function(m) m.StartsWith("Download Failed!!!") AndAlso m.Contains("404")).Count())
                 Dim update = TOOL_ALL_IN_ONE.My.MyProject.Forms.Form5
                 update.Show()
                 WaitFor(Function() update.Label1.Text = "Download Failed", "Download Failed")
                 Assert.Contains("404", update.Label2.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub FactoryImage_ADamagedImageStopsBeforeTheWipe()
+        SetPhone("fastboot")
+        Serve("https://dl.google.com/dl/android/aosp/bullhead-nmf26f-factory-7ad6b52c.zip", "not a zip")
+        Serve("https://basketbuild.com/uploads/devs/obtelor/Stock_Firmware/OnePlus2Oxygen_14_OTA_011_all_1512111634_fastboot.zip", "not a zip")
+        Run(Sub()
+                JobTests.FlashFactoryImage("Nexus 5X", "N5X 7.1.1 (NMF26F)")
+                JobTests.FlashFactoryImage("OnePlus Two", "Oxygen OS 2.2.1")
+                Assert.Equal(2, Messages.Where(Function(m) m.StartsWith("The image is damaged!!!")).Count())
+                Assert.Empty(PhoneDone())
             End Sub)
     End Sub
 

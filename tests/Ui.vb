@@ -15,9 +15,6 @@ Public Module Ui
     Private Sub Start()
         ' The runner moves to the tests' folder: back to the working folder that test.sh started it in.
         Environment.CurrentDirectory = Environment.GetEnvironmentVariable("PWD")
-        ' The program leaves its answer from the update server open, once a run; the tests start it
-        ' several times in one process.
-        Net.ServicePointManager.DefaultConnectionLimit = 100
         ServeThisVersion()
         Dim ready As New Threading.ManualResetEventSlim
         Dim thread As New Threading.Thread(
