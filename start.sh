@@ -11,8 +11,4 @@ RUN=$(mkdir -p "${RUN:-$root/run}" && cd "${RUN:-$root/run}" && pwd)
 export TOOL_SERVED=${TOOL_SERVED:-$root/stubs/served}
 . "$root/stubs/stand-ins.sh"
 cd "$RUN/work"
-if [ -n "$DISPLAY" ]; then
-  mono "$root/src/bin/Debug/net48/TOOLALLINONE.exe" < /dev/null
-else
-  xvfb-run -a mono "$root/src/bin/Debug/net48/TOOLALLINONE.exe" < /dev/null
-fi
+mono "$root/src/bin/Debug/net48/TOOLALLINONE.exe" < /dev/null

@@ -7,9 +7,10 @@ dotnet build "$root/TOOLALLINONE.slnx"
 runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 RUN=$(mktemp -d)
 export TOOL_SERVED=$RUN/served
+unset DISPLAY
 . "$root/stubs/stand-ins.sh"
 # The tests run in the runner's process, whose settings read the .exe.config beside it: give it the program's.
 cp -r "$(dirname "$runner")" "$RUN/runner"
 cp "$root/src/bin/Debug/net48/TOOLALLINONE.exe.config" "$RUN/runner/xunit.console.exe.config"
 cd "$RUN/work"
-xvfb-run -a mono "$RUN/runner/xunit.console.exe" "$root/tests/bin/Debug/net48/TOOLALLINONE.Tests.dll" -noappdomain -parallel none "$@" < /dev/null
+mono "$RUN/runner/xunit.console.exe" "$root/tests/bin/Debug/net48/TOOLALLINONE.Tests.dll" -noappdomain -parallel none "$@" < /dev/null

@@ -3,7 +3,7 @@
 # Makes RUN/work (the program's working folder, with adb.exe and fastboot.exe), RUN/bin (cmd.exe,
 # put first on PATH), RUN/home (the HOME of the run, which alone trusts the run's certificate
 # authority) and RUN/phone.txt (the phone, see phone/Phone.vb), then starts the web stand-in and
-# sets http_proxy to it.
+# sets http_proxy to it, and, when no DISPLAY is set, starts Xvfb on a free display and sets DISPLAY.
 stubs=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 mkdir -p "$RUN/work" "$RUN/bin" "$RUN/home" "$TOOL_SERVED"
 if [ ! -f "$RUN/server.pfx" ]; then
@@ -28,6 +28,14 @@ export PATH="$RUN/bin:$PATH"
 port=$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')
 mono "$stubs/web/bin/Debug/net48/web.exe" "$port" "$TOOL_SERVED" "$RUN/server.pfx" stand-in > "$RUN/web.log" 2>&1 &
 web_pid=$!
-trap 'kill $web_pid 2>/dev/null' EXIT
 export http_proxy=http://127.0.0.1:$port
+if [ -z "$DISPLAY" ]; then
+  # Xvfb itself takes a free display, and writes its number once it accepts clients.
+  rm -f "$RUN/display"
+  Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$RUN/display" 2>"$RUN/xvfb.log" &
+  xvfb_pid=$!
+  for i in $(seq 50); do [ -s "$RUN/display" ] && break; sleep 0.2; done
+  export DISPLAY=:$(cat "$RUN/display")
+fi
+trap 'kill $web_pid $xvfb_pid 2>/dev/null' EXIT
 for i in $(seq 50); do grep -q serving "$RUN/web.log" && break; sleep 0.2; done
