@@ -4,8 +4,8 @@ Imports System.IO.Compression.ZipFile
 Public Class Form1
     Dim devicesbat As New ProcessStartInfo("cmd.exe", "/c """ + Application.StartupPath + "\devices.bat""")
     Public fastyes As String = ""
-    Private status2 As String
-    Private statu As String
+    Private device As String
+    Private model As String
     Private status As String
 
     Private script As String = "@echo off
@@ -544,9 +544,9 @@ exit"
             Button14.Text = "Check"
             Exit Sub
         End If
-        Dim sr5 As New StreamReader("devices")
-        status = sr5.ReadLine()
-        sr5.Close()
+        Dim devicesReader As New StreamReader("devices")
+        status = devicesReader.ReadLine()
+        devicesReader.Close()
         Try
             My.Computer.FileSystem.DeleteFile("devices")
         Catch
@@ -603,78 +603,78 @@ exit"
             Button12.Enabled = True
             Exit Sub
         End If
-        Dim sr2 As New StreamReader("model")
-        statu = sr2.ReadLine()
-        sr2.Close()
+        Dim modelReader As New StreamReader("model")
+        model = modelReader.ReadLine()
+        modelReader.Close()
         Try
             My.Computer.FileSystem.DeleteFile("model")
         Catch
 
         End Try
-        If statu = "LEX720" Or statu = "LEX727" Then
+        If model = "LEX720" Or model = "LEX727" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("LeEco Le Pro 3")
-        ElseIf statu = "Le X820" Or statu = "Le X821" Or statu = "Le X822" Or statu = "Le X829" Then
+        ElseIf model = "Le X820" Or model = "Le X821" Or model = "Le X822" Or model = "Le X829" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("LeEco Le Max 2")
-        ElseIf statu = "ZUK Z2151" Or statu = "ZUK Edge" Or statu = "Z2151" Then
+        ElseIf model = "ZUK Z2151" Or model = "ZUK Edge" Or model = "Z2151" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("ZUK Edge")
-        ElseIf statu = "Z2 Plus" Or statu = "Z2" Or statu = "Z2Plus" Or statu = "z2 plus" Or statu = "ZUK Z2131" Or statu = "ZUK Z2132" Or statu = "Z2131" Or statu = "Z2132" Then
+        ElseIf model = "Z2 Plus" Or model = "Z2" Or model = "Z2Plus" Or model = "z2 plus" Or model = "ZUK Z2131" Or model = "ZUK Z2132" Or model = "Z2131" Or model = "Z2132" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("ZUK Z2")
-        ElseIf statu = "Z2 Z2121" Or statu = "Z2 Pro" Or statu = "ZUK Z2121" Or statu = "Z2121" Then
+        ElseIf model = "Z2 Z2121" Or model = "Z2 Pro" Or model = "ZUK Z2121" Or model = "Z2121" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("ZUK Z2 PRO")
-        ElseIf statu = "Z1 Z1221" Or statu = "Z1221" Or statu = "ZUK Z1" Or statu = "Z1" Or statu = "Zuk Z1" Then
+        ElseIf model = "Z1 Z1221" Or model = "Z1221" Or model = "ZUK Z1" Or model = "Z1" Or model = "Zuk Z1" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("ZUK Z1")
-        ElseIf statu = "A3000" Or statu = "A3003" Or statu = "ONE A3000" Or statu = "ONE A3003" Then
+        ElseIf model = "A3000" Or model = "A3003" Or model = "ONE A3000" Or model = "ONE A3003" Then
             Shell("cmd.exe /cadb shell getprop ro.product.device > dev", vbHide, True)
-            Dim sr3 As New StreamReader("dev")
-            status2 = LCase(sr3.ReadLine())
-            sr3.Close()
+            Dim deviceReader As New StreamReader("dev")
+            device = LCase(deviceReader.ReadLine())
+            deviceReader.Close()
             Try
                 My.Computer.FileSystem.DeleteFile("dev")
             Catch
 
             End Try
-            If status2 = "oneplus3" Then
+            If device = "oneplus3" Then
                 Label3.ForeColor = Color.Green
                 ComboBox1.SelectedItem = ("OnePlus 3")
-            ElseIf status2 = "oneplus3t" Then
+            ElseIf device = "oneplus3t" Then
                 Label3.ForeColor = Color.Green
                 ComboBox1.SelectedItem = ("OnePlus 3T")
             End If
-        ElseIf statu = "A3005" Or statu = "A3010" Or statu = "ONE A3005" Or statu = "ONE A3010" Then
+        ElseIf model = "A3005" Or model = "A3010" Or model = "ONE A3005" Or model = "ONE A3010" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("OnePlus 3T")
-        ElseIf statu = "A0001" Or statu = "A1001" Or statu = "ONE A0001" Or statu = "ONE A1001" Then
+        ElseIf model = "A0001" Or model = "A1001" Or model = "ONE A0001" Or model = "ONE A1001" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("OnePlus One")
-        ElseIf statu = "A2001" Or statu = "A2003" Or statu = "A2005" Or statu = "ONE A2001" Or statu = "ONE A2003" Or statu = "ONE A2005" Then
+        ElseIf model = "A2001" Or model = "A2003" Or model = "A2005" Or model = "ONE A2001" Or model = "ONE A2003" Or model = "ONE A2005" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("OnePlus Two")
-        ElseIf statu = "E1001" Or statu = "E1003" Or statu = "ONE E1001" Or statu = "ONE E1003" Then
+        ElseIf model = "E1001" Or model = "E1003" Or model = "ONE E1001" Or model = "ONE E1003" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("OnePlus X")
-        ElseIf statu = "Nexus 4" Then
+        ElseIf model = "Nexus 4" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("Nexus 4")
-        ElseIf statu = "Nexus 5" Then
+        ElseIf model = "Nexus 5" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("Nexus 5")
-        ElseIf statu = "Nexus 6" Then
+        ElseIf model = "Nexus 6" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("Nexus 6")
-        ElseIf statu = "Nexus 5X" Then
+        ElseIf model = "Nexus 5X" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("Nexus 5X")
-        ElseIf statu = "Nexus 6P" Then
+        ElseIf model = "Nexus 6P" Then
             Label3.ForeColor = Color.Green
             ComboBox1.SelectedItem = ("Nexus 6P")
         Else
-            If statu = "" Then
+            If model = "" Then
                 MsgBox("No device detected")
                 Label3.Text = "No Device"
                 Label3.ForeColor = Color.Red
@@ -685,7 +685,7 @@ exit"
                 Label3.ForeColor = Color.Blue
             End If
         End If
-        Label3.Text = statu
+        Label3.Text = model
         Button12.Text = "Check"
         Button12.Enabled = True
     End Sub
