@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.MarshalByRefObject
 Public Class Form3
     Dim directoryd As String
     Dim directoryg As String = ""
