@@ -6,7 +6,7 @@ Public Class Form10
     ''' The URL ends in a slash because the file name is appended directly to it when the download
     ''' starts.
     ''' </summary>
-    Dim basketlink As String = "https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/TWRP/"
+    Dim githublink As String = "https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/TWRP/"
     Dim directory As String
     ''' <summary>
     ''' WithEvents lets the Handles clauses below attach to this client's download events.
@@ -188,7 +188,7 @@ Public Class Form10
         ' raised on that thread, so the handlers can touch controls directly. Example: "OnePlus 3"
         ' with "TWRP 3.1.0 OP3" saves to TWRP_recovery\OP3\TWRP-3.1.0-OP3.img, relative to the
         ' current directory.
-        downloader.DownloadFileAsync(New Uri(basketlink & recovery), directory & recovery)
+        downloader.DownloadFileAsync(New Uri(githublink & recovery), directory & recovery)
 
     End Sub
 

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class Form11
     Dim driver As String
-    Dim basketlink As String = "https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/Drivers/"
+    Dim githublink As String = "https://github.com/obtelor/TOOL_ALL_IN_ONE_files/raw/master/Drivers/"
     Private WithEvents downloader As New System.Net.WebClient
     Private Sub Form11_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The same test as Form1's Button1: the ZUK phones have an installer of their own.
@@ -13,7 +13,7 @@ Public Class Form11
         Else
             driver = "Drivers.zip"
         End If
-        downloader.DownloadFileAsync(New Uri(basketlink & driver), "Drivers\" & driver)
+        downloader.DownloadFileAsync(New Uri(githublink & driver), "Drivers\" & driver)
     End Sub
 
     Private Sub downloader_DownloadProgressChanged(sender As Object, e As System.Net.DownloadProgressChangedEventArgs) Handles downloader.DownloadProgressChanged

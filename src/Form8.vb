@@ -9,7 +9,7 @@ Imports System.Net
 Public Class Form8
     Dim recovery As String
     Private WithEvents downloader As New System.Net.WebClient
-    Dim basketlink As String = "https://github.com/example-user/TOOL_ALL_IN_ONE_files/raw/master/Stock_Recovery/"
+    Dim githublink As String = "https://github.com/example-user/TOOL_ALL_IN_ONE_files/raw/master/Stock_Recovery/"
     Dim directory As String
     Private Sub Form8_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Form1.ComboBox1.SelectedItem = "" Then
@@ -40,8 +40,8 @@ Public Class Form8
             directory = "Stock_recovery\LP3\"
         End If
         ' Returns at once while the transfer runs in the background. For "OnePlus 3" it saves
-        ' basketlink + "OP3_recovery.img" as "Stock_recovery\OP3\OP3_recovery.img".
-        downloader.DownloadFileAsync(New Uri(basketlink + recovery), directory + recovery)
+        ' githublink + "OP3_recovery.img" as "Stock_recovery\OP3\OP3_recovery.img".
+        downloader.DownloadFileAsync(New Uri(githublink + recovery), directory + recovery)
     End Sub
 
     Private Sub downloader_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles downloader.DownloadProgressChanged
