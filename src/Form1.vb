@@ -507,7 +507,6 @@ exit"
     Dim virgolette As String = """"
     Dim frecovery As String = "cmd.exe /cfastboot flash recovery "
     Dim brecovery As String = "cmd.exe /cfastboot boot "
-    Dim directoryd As String
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         Form6.Show()
     End Sub
@@ -520,7 +519,6 @@ exit"
             MsgBox("No Internet Connection Available")
         End If
     End Sub
-    Dim driversi As String
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         System.Diagnostics.Process.Start("http://forum.xda-developers.com/android/software/tool-tool-one-driversunlocktwrpfactory-t3358711")
     End Sub

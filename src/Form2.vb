@@ -4,7 +4,6 @@
 ''' </summary>
 Public Class Form2
     Dim recovery As String
-    Dim extension As String
     Dim directory As String
     ''' <summary>
     ''' A single double-quote character, placed around each path so that a path with spaces reaches

@@ -3,9 +3,6 @@ Public Class Form3
     Dim directoryd As String
     Dim directoryg As String = ""
     Dim rom As String
-    Dim flashallg As String = "flash-all.bat"
-    Dim formato As String = ".zip"
-    Dim directoryf As String
     Dim rom2 As String
 
     Private Sub Form3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
